@@ -1,0 +1,88 @@
+Public Class cmdclass
+
+	''' <summary>
+	''' Arguments are: 1 the verb, 2 the job name, 3 the target folder, then the addresses or the
+	''' list file. An unknown verb does nothing.
+	''' </summary>
+	Public Sub New(ByVal CommandLine() As String)
+		System.Console.WriteLine("fucker")
+		If (CommandLine(1) = "add") Or (CommandLine(1) = "add-nostart") Then AddURLs(CommandLine)
+		If (CommandLine(1) = "addlist") Or (CommandLine(1) = "addlist-nostart") Then CMDLoadURLFile(CommandLine)
+	End Sub
+
+	Public Sub AddURLs(ByVal CommandLine() As String)
+		Dim oBitsMgr As New BITS.Manager
+		Dim oJob As BITS.Job, A As Integer, Path As String
+
+		oJob = oBitsMgr.CreateJob(CommandLine(2))
+		Path = CommandLine(3)
+		' Adds a trailing backslash so the folder and the file name join into one path.
+		If Right(Path, 1) <> "\" Then Path &= "\"
+		For A = 4 To UBound(CommandLine)
+			' The local name is the text after the last slash. An address ending in a slash gives
+			' an empty name.
+			oJob.AddFile(Path & LastPath(CommandLine(A)), CommandLine(A))
+		Next A
+		If CommandLine(1) = "add" Then oJob.ResumeJob()
+	End Sub
+
+	Private Sub CMDLoadURLFile(ByVal CommandLine() As String)
+		Dim FileN As String = CommandLine(4), FileB As IO.FileStream, A As Integer
+		Dim A2 As String, A3() As String
+		Dim A4() As Byte, BitsMgr As BITS.Manager, NewBtJob As BITS.Job, BasePath As String
+
+		FileB = New IO.FileStream(FileN, IO.FileMode.Open)
+		ReDim A4(FileB.Length - 1)
+		FileB.Read(A4, 0, FileB.Length)
+		FileB.Flush()
+		FileB.Close()
+
+		BitsMgr = New BITS.Manager
+		NewBtJob = BitsMgr.CreateJob(CommandLine(2))
+		BasePath = CommandLine(3)
+		If Right(BasePath, 1) <> "\" Then BasePath &= "\"
+
+		A2 = System.Text.Encoding.ASCII.GetString(A4)
+		' Lines are split only on CRLF. Only lines that start with lowercase "http:" are queued.
+		A3 = Split(A2, vbCrLf)
+		For A = 0 To UBound(A3)
+			If Mid(A3(A), 1, 5) = "http:" Then
+				' CheckURL cleans only the local file name. The remote address is queued exactly
+				' as written.
+				NewBtJob.AddFile(BasePath & LastPath(CheckURL(A3(A))), A3(A))
+			End If
+		Next A
+
+		If (CommandLine(1) = "addlist") Then NewBtJob.ResumeJob()
+
+	End Sub
+
+	''' <summary>
+	''' Removes every "?" and "," and turns each "%20" into a space. For example, "a%20b?x=1,2"
+	''' becomes "a bx=12".
+	''' </summary>
+	Public Function CheckURL(ByVal URL As String) As String
+		Do
+			If InStr(URL, "?") > 0 Then URL = Mid(URL, 1, InStr(URL, "?") - 1) & Mid(URL, InStr(URL, "?") + 1)
+		Loop While InStr(URL, "?")
+		Do
+			If InStr(URL, ",") > 0 Then URL = Mid(URL, 1, InStr(URL, ",") - 1) & Mid(URL, InStr(URL, ",") + 1)
+		Loop While InStr(URL, ",")
+		Do
+			If InStr(URL, "%20") > 0 Then URL = Mid(URL, 1, InStr(URL, "%20") - 1) & " " & Mid(URL, InStr(URL, "%20") + 3)
+		Loop While InStr(URL, "%20")
+		Return URL
+	End Function
+
+	Private Function LastPath(ByVal Path As String) As String
+		Dim A As Long, C As String, D As String
+
+		For A = Len(Path) To 1 Step -1
+			C = Mid(Path, A, 1)
+			If (C = "/") Or (C = "\") Then Exit For
+			D = C & D
+		Next A
+		Return D
+	End Function
+
+End Class
