@@ -1,0 +1,102 @@
+' Stand-in for the Windows BITS service (see Interop.vb): one file of a job, fetched through the
+' framework's WebRequest (http, https, file) into a temporary file beside its local name.
+Imports System.Net
+
+Public Class BackgroundCopyFile
+	Implements IBackgroundCopyFile
+
+	Friend RemoteName As String
+	Friend LocalName As String
+	''' <summary>
+	''' UInt64.MaxValue while the size is not known, as with the service.
+	''' </summary>
+	Friend Total As ULong = ULong.MaxValue
+	Friend Transferred As ULong
+	Friend Completed As Boolean
+	''' <summary>
+	''' The server's Last-Modified time in UTC ticks, 0 where none was given.
+	''' </summary>
+	Friend LastModified As Long
+
+	Friend ReadOnly Property TempName() As String
+		Get
+			Return LocalName & ".bits.tmp"
+		End Get
+	End Property
+
+	Friend Sub DeleteTemp()
+		If IO.File.Exists(TempName) Then IO.File.Delete(TempName)
+	End Sub
+
+	''' <summary>
+	''' Fetches the file from its start. A URL carrying user:password@ sends those as credentials.
+	''' Returns False when the job stopped being active meanwhile.
+	''' </summary>
+	Friend Function Fetch(ByVal job As BackgroundCopyJob) As Boolean
+		Dim address As New UriBuilder(RemoteName)
+		Dim request As WebRequest
+
+		If address.UserName <> "" Then
+			Dim login As New NetworkCredential(Uri.UnescapeDataString(address.UserName), Uri.UnescapeDataString(address.Password))
+			address.UserName = ""
+			address.Password = ""
+			request = WebRequest.Create(address.Uri)
+			request.Credentials = login
+		Else
+			request = WebRequest.Create(address.Uri)
+		End If
+
+		Using response As WebResponse = request.GetResponse(), source As Stream = response.GetResponseStream(), target As New FileStream(TempName, FileMode.Create)
+			SyncLock BackgroundCopyManagerClass.Jobs
+				If Not job.Active Then Return False
+				Total = If(response.ContentLength >= 0, CULng(response.ContentLength), ULong.MaxValue)
+				Transferred = 0
+				If response.Headers("Last-Modified") <> "" Then LastModified = CType(response, HttpWebResponse).LastModified.ToUniversalTime().Ticks
+				job.State = BG_JOB_STATE.BG_JOB_STATE_TRANSFERRING
+				job.Save()
+			End SyncLock
+
+			Dim buffer(65535) As Byte
+			Dim count As Integer = source.Read(buffer, 0, buffer.Length)
+			Dim saved As Date = Date.UtcNow
+			Do While count > 0
+				target.Write(buffer, 0, count)
+				SyncLock BackgroundCopyManagerClass.Jobs
+					If Not job.Active Then Return False
+					Transferred += CULng(count)
+					' Progress is written for other processes about once a second.
+					If (Date.UtcNow - saved).TotalSeconds >= 1 Then
+						job.Save()
+						saved = Date.UtcNow
+					End If
+				End SyncLock
+				count = source.Read(buffer, 0, buffer.Length)
+			Loop
+		End Using
+
+		SyncLock BackgroundCopyManagerClass.Jobs
+			If Not job.Active Then Return False
+			Total = Transferred
+			Completed = True
+			job.Save()
+		End SyncLock
+		Return True
+	End Function
+
+	Public Sub GetRemoteName(ByRef pVal As String) Implements IBackgroundCopyFile.GetRemoteName
+		pVal = RemoteName
+	End Sub
+
+	Public Sub GetLocalName(ByRef pVal As String) Implements IBackgroundCopyFile.GetLocalName
+		pVal = LocalName
+	End Sub
+
+	Public Sub GetProgress(ByRef pVal As _BG_FILE_PROGRESS) Implements IBackgroundCopyFile.GetProgress
+		SyncLock BackgroundCopyManagerClass.Jobs
+			pVal.BytesTotal = Total
+			pVal.BytesTransferred = Transferred
+			pVal.Completed = If(Completed, 1, 0)
+		End SyncLock
+	End Sub
+
+End Class
