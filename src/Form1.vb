@@ -23,6 +23,12 @@ Public Class Form1
     Private BlankString As String = "                                                            "
     Private NotifyText As String
     Private CancelBuffer As Integer
+    ''' <summary>
+    ''' Set once the program is ending, so that closing no longer goes to the tray and
+    ''' Application.Exit, which raises Closing again, is called only once. The tray icon is disposed
+    ''' before each Application.Exit, which leaves it to a finalizer otherwise.
+    ''' </summary>
+    Private Exiting As Boolean
     Private myAssembly As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
     Private myStream1 As System.IO.Stream = myAssembly.GetManifestResourceStream("WinBITS.down.ico")
     Private Ico1 As New System.Drawing.Icon(myStream1)
@@ -102,7 +108,10 @@ Public Class Form1
         If thisProcs.Length > 1 Then
             Timer1.Enabled = False
             MsgBox("Another Instance of WinBITS is already running")
+            Exiting = True
+            NotifyIcon1.Dispose()
             Application.Exit()
+            Exit Sub
         End If
 
 
@@ -154,8 +163,8 @@ Public Class Form1
         Next
 
         ' Seeding with the current clipboard keeps text copied before start-up from being taken as
-        ' a new link.
-        LastClipboard = Clipboard.GetDataObject.GetData(DataFormats.Text, True)
+        ' a new link. An empty clipboard may give no data object at all.
+        If Clipboard.GetDataObject IsNot Nothing Then LastClipboard = Clipboard.GetDataObject.GetData(DataFormats.Text, True)
         ' Created once and reused. UpdateList reads it on every tick, so it must exist before the
         ' first tick.
         frmInfo = New frmInfo
@@ -175,13 +184,15 @@ Public Class Form1
     Private Sub Form1_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' With this option on, closing only sends the window to the tray. The real exit goes
         ' through the tray menu, which also saves the options.
-        If frmOptions.GlobalForm.chkClose.Checked Then
+        If frmOptions.GlobalForm.chkClose.Checked And Not Exiting Then
             Me.WindowState = FormWindowState.Minimized
             Me.ShowInTaskbar = False
             Me.FormBorderStyle = Windows.Forms.FormBorderStyle.SizableToolWindow
             e.Cancel = True
-        Else
+        ElseIf Not Exiting Then
+            Exiting = True
             frmOptions.GlobalForm.UpdateOptions()
+            NotifyIcon1.Dispose()
             Application.Exit()
         End If
     End Sub
@@ -556,6 +567,8 @@ Public Class Form1
     Private Sub MenuItem29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem29.Click
         'exit
         frmOptions.GlobalForm.UpdateOptions()
+        Exiting = True
+        NotifyIcon1.Dispose()
         Application.Exit()
 
     End Sub
@@ -669,6 +682,7 @@ L0:
 
         ' Only a change of clipboard text counts as new, so the same copied text is not offered
         ' twice in a row.
+        If Clipboard.GetDataObject Is Nothing Then Exit Sub
         If LastClipboard <> Clipboard.GetDataObject.GetData(DataFormats.Text, True) Then
             Dim B As String = Clipboard.GetDataObject.GetData(DataFormats.Text, True)
             LastClipboard = B

@@ -116,9 +116,7 @@ Public Class TaskBarNotifier
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         e.Graphics.DrawImage(BackgroundBitmap, 0, 0, BackgroundBitmap.Width, BackgroundBitmap.Height)
         e.Graphics.DrawImage(CloseBitmap, CloseRectangle)
-        Using titleFont As New Font(Font, FontStyle.Bold)
-            TextRenderer.DrawText(e.Graphics, TitleText, titleFont, TitleRectangle, Color.Black, TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
-        End Using
+        TextRenderer.DrawText(e.Graphics, TitleText, Font, TitleRectangle, Color.Black, TextFormatFlags.VerticalCenter)
         TextRenderer.DrawText(e.Graphics, ContentText, Font, TextRectangle, Color.Black, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.WordBreak)
         ' A focus rectangle marks clickable text while the mouse is over it.
         If DrawTextFocusRect And TextClickEnabled And MouseOverText Then ControlPaint.DrawFocusRectangle(e.Graphics, TextRectangle)
