@@ -1,0 +1,49 @@
+Imports WinBITS.BITS
+
+Public Class CommandLineTests
+    Inherits ProgramTest
+
+    ''' <summary>
+    ''' Runs the program as a user would, in a process of its own, and waits for it to end.
+    ''' </summary>
+    Private Function RunProgram(ByVal arguments As String) As Integer
+        Dim start As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "WinBITS.exe") & """ " & arguments)
+        start.UseShellExecute = False
+        start.RedirectStandardError = True
+        Using program As Process = Process.Start(start)
+            Dim errors As String = program.StandardError.ReadToEnd()
+            Assert.True(program.WaitForExit(60000))
+            Assert.True(program.ExitCode = 0, errors)
+            Return program.ExitCode
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub AddMakesOneJobPerCommandAndOnlyAddStartsIt()
+        Assert.Equal(0, RunProgram("add started " & Work & " http://127.0.0.1:9/dir/one.zip http://127.0.0.1:9/two.txt"))
+        Assert.Equal(0, RunProgram("add-nostart waiting " & Work & " http://127.0.0.1:9/three.iso"))
+
+        Dim jobs As JobCollection = Service.GetListofJobs()
+        Assert.Equal(2, jobs.Count)
+        Assert.Equal("started", jobs(0).DisplayName)
+        Assert.NotEqual(JobState.Suspended, jobs(0).State)
+        Assert.Equal({"http://127.0.0.1:9/dir/one.zip", "http://127.0.0.1:9/two.txt"}, jobs(0).Files.Select(Function(f) f.RemoteName))
+        Assert.Equal({Work & "\one.zip", Work & "\two.txt"}, jobs(0).Files.Select(Function(f) f.LocalName))
+        Assert.Equal("waiting", jobs(1).DisplayName)
+        Assert.Equal(JobState.Suspended, jobs(1).State)
+    End Sub
+
+    <Fact>
+    Public Sub AddListQueuesTheHttpLinesOfTheFileWithCleanedLocalNames()
+        Dim list As String = Path.Combine(Work, "list.txt")
+        File.WriteAllText(list, "http://host/a%20b.zip?x=1,2" & vbCrLf & "https://host/secure.zip" & vbCrLf & "ftp://host/c.zip" & vbCrLf & vbCrLf & "http://host/d.zip" & vbLf & "http://host/e.zip")
+
+        Dim command As New cmdclass({"WinBITS.exe", "addlist-nostart", "list", Work, list})
+
+        Dim listed As Job = Service.GetListofJobs()(0)
+        Assert.Equal(JobState.Suspended, listed.State)
+        Assert.Equal({"http://host/a%20b.zip?x=1,2", "http://host/d.zip" & vbLf & "http://host/e.zip"}, listed.Files.Select(Function(f) f.RemoteName))
+        Assert.Equal({Work & "\a b.zipx=12", Work & "\e.zip"}, listed.Files.Select(Function(f) f.LocalName))
+    End Sub
+
+End Class
