@@ -34,17 +34,15 @@ Public Class BackgroundCopyFile
 	''' </summary>
 	Friend Function Fetch(ByVal job As BackgroundCopyJob) As Boolean
 		Dim address As New UriBuilder(RemoteName)
-		Dim request As WebRequest
+		Dim login As NetworkCredential = Nothing
 
 		If address.UserName <> "" Then
-			Dim login As New NetworkCredential(Uri.UnescapeDataString(address.UserName), Uri.UnescapeDataString(address.Password))
+			login = New NetworkCredential(Uri.UnescapeDataString(address.UserName), Uri.UnescapeDataString(address.Password))
 			address.UserName = ""
 			address.Password = ""
-			request = WebRequest.Create(address.Uri)
-			request.Credentials = login
-		Else
-			request = WebRequest.Create(address.Uri)
 		End If
+		Dim request As WebRequest = WebRequest.Create(address.Uri)
+		If login IsNot Nothing Then request.Credentials = login
 
 		Using response As WebResponse = request.GetResponse(), source As Stream = response.GetResponseStream(), target As New FileStream(TempName, FileMode.Create)
 			SyncLock BackgroundCopyManagerClass.Jobs
