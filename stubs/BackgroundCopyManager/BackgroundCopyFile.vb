@@ -1,5 +1,5 @@
 ' Stand-in for the Windows BITS service (see Interop.vb): one file of a job, fetched through the
-' framework's WebRequest (http, https, file) into a temporary file beside its local name.
+' framework's WebRequest (http, https, file) into a temporary file of the job's beside its local name.
 Imports System.Net
 
 Public Class BackgroundCopyFile
@@ -18,21 +18,21 @@ Public Class BackgroundCopyFile
 	''' </summary>
 	Friend LastModified As Long
 
-	Friend ReadOnly Property TempName() As String
-		Get
-			Return LocalName & ".bits.tmp"
-		End Get
-	End Property
+	''' <summary>
+	''' The job's own temporary file for this one.
+	''' </summary>
+	Friend Function TempName(ByVal jobId As String) As String
+		Return LocalName & "." & jobId & ".bits.tmp"
+	End Function
 
-	Friend Sub DeleteTemp()
-		If IO.File.Exists(TempName) Then IO.File.Delete(TempName)
+	Friend Sub DeleteTemp(ByVal jobId As String)
+		If IO.File.Exists(TempName(jobId)) Then IO.File.Delete(TempName(jobId))
 	End Sub
 
 	''' <summary>
-	''' Fetches the file from its start. A URL carrying user:password@ sends those as credentials.
-	''' Returns False when the job stopped being active meanwhile.
+	''' A request for the file. A URL carrying user:password@ sends those as credentials.
 	''' </summary>
-	Friend Function Fetch(ByVal job As BackgroundCopyJob) As Boolean
+	Private Function NewRequest() As WebRequest
 		Dim address As New UriBuilder(RemoteName)
 		Dim login As NetworkCredential = Nothing
 
@@ -43,11 +43,31 @@ Public Class BackgroundCopyFile
 		End If
 		Dim request As WebRequest = WebRequest.Create(address.Uri)
 		If login IsNot Nothing Then request.Credentials = login
+		Return request
+	End Function
 
-		Using response As WebResponse = request.GetResponse(), source As Stream = response.GetResponseStream(), target As New FileStream(TempName, FileMode.Create)
+	''' <summary>
+	''' Asks the server for the file's size; a server that gives none fails the job.
+	''' </summary>
+	Friend Sub LearnSize()
+		Dim request As WebRequest = NewRequest()
+
+		request.Method = "HEAD"
+		Using response As WebResponse = request.GetResponse()
+			If response.ContentLength < 0 Then Throw New WebException("No size given for " & RemoteName)
+			SyncLock BackgroundCopyManagerClass.Jobs
+				Total = CULng(response.ContentLength)
+			End SyncLock
+		End Using
+	End Sub
+
+	''' <summary>
+	''' Fetches the file from its start. Returns False when the job stopped being active meanwhile.
+	''' </summary>
+	Friend Function Fetch(ByVal job As BackgroundCopyJob) As Boolean
+		Using response As WebResponse = NewRequest().GetResponse(), source As Stream = response.GetResponseStream(), target As New FileStream(TempName(job.Id), FileMode.Create)
 			SyncLock BackgroundCopyManagerClass.Jobs
 				If Not job.Active Then Return False
-				Total = If(response.ContentLength >= 0, CULng(response.ContentLength), ULong.MaxValue)
 				Transferred = 0
 				If response.Headers("Last-Modified") <> "" Then LastModified = CType(response, HttpWebResponse).LastModified.ToUniversalTime().Ticks
 				job.State = BG_JOB_STATE.BG_JOB_STATE_TRANSFERRING

@@ -83,9 +83,10 @@ Public Class BackgroundCopyJob
 	End Sub
 
 	''' <summary>
-	''' Fetches every file not yet done, one after the other. Stops when the job is suspended or
-	''' cancelled meanwhile; a failure puts the job in the Error state. The callback is called from
-	''' this, the worker's, thread.
+	''' Learns the size of every file not yet done, then fetches them one after the other. Stops when
+	''' the job is suspended or cancelled meanwhile; a failure puts the job in the Error state, but the
+	''' end of the process leaves it active for the next worker. The callback is called from this, the
+	''' worker's, thread.
 	''' </summary>
 	Friend Sub Transfer()
 		SyncLock BackgroundCopyManagerClass.Jobs
@@ -93,19 +94,22 @@ Public Class BackgroundCopyJob
 			State = BG_JOB_STATE.BG_JOB_STATE_CONNECTING
 			Save()
 		End SyncLock
-		For Each file As BackgroundCopyFile In Files.ToArray()
-			Try
+		Try
+			For Each file As BackgroundCopyFile In Files.ToArray()
+				If Not file.Completed Then file.LearnSize()
+			Next
+			For Each file As BackgroundCopyFile In Files.ToArray()
 				If Not file.Completed AndAlso Not file.Fetch(Me) Then Return
-			Catch ex As Exception
-				SyncLock BackgroundCopyManagerClass.Jobs
-					If Not Active Then Return
-					State = BG_JOB_STATE.BG_JOB_STATE_ERROR
-					Save()
-				End SyncLock
-				If m_Callback IsNot Nothing Then m_Callback.JobError(Me)
-				Return
-			End Try
-		Next
+			Next
+		Catch ex As Exception When (Threading.Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested) = 0
+			SyncLock BackgroundCopyManagerClass.Jobs
+				If Not Active Then Return
+				State = BG_JOB_STATE.BG_JOB_STATE_ERROR
+				Save()
+			End SyncLock
+			If m_Callback IsNot Nothing Then m_Callback.JobError(Me)
+			Return
+		End Try
 		SyncLock BackgroundCopyManagerClass.Jobs
 			If Not Active Then Return
 			State = BG_JOB_STATE.BG_JOB_STATE_TRANSFERRED
@@ -162,7 +166,7 @@ Public Class BackgroundCopyJob
 	Public Sub Cancel() Implements IBackgroundCopyJob.Cancel
 		SyncLock BackgroundCopyManagerClass.Jobs
 			For Each file As BackgroundCopyFile In Files
-				file.DeleteTemp()
+				file.DeleteTemp(Id)
 			Next
 			Leave(BG_JOB_STATE.BG_JOB_STATE_CANCELLED)
 		End SyncLock
@@ -177,10 +181,10 @@ Public Class BackgroundCopyJob
 			For Each file As BackgroundCopyFile In Files
 				If file.Completed Then
 					If IO.File.Exists(file.LocalName) Then IO.File.Delete(file.LocalName)
-					IO.File.Move(file.TempName, file.LocalName)
+					IO.File.Move(file.TempName(Id), file.LocalName)
 					If file.LastModified <> 0 Then IO.File.SetLastWriteTimeUtc(file.LocalName, New Date(file.LastModified, DateTimeKind.Utc))
 				Else
-					file.DeleteTemp()
+					file.DeleteTemp(Id)
 				End If
 			Next
 			Leave(BG_JOB_STATE.BG_JOB_STATE_ACKNOWLEDGED)
@@ -231,6 +235,7 @@ Public Class BackgroundCopyJob
 
 	Public Sub SetNotifyInterface(ByVal Val As Object) Implements IBackgroundCopyJob.SetNotifyInterface
 		m_Callback = Val
+		BackgroundCopyManagerClass.StartWorker()
 	End Sub
 
 End Class

@@ -1,6 +1,7 @@
 ' Stand-in for the Windows BITS service (see Interop.vb). Jobs are kept as one file each in a folder
 ' under LocalApplicationData, so they outlive the process; one process at a time, the one holding the
-' lock on worker.lock there, transfers them on a background thread.
+' lock on worker.lock there, transfers them on a background thread. Only a process that takes the jobs'
+' notices (the window) does so, as the notices are called in the process doing the transfer.
 Imports System.Threading
 
 Public Class BackgroundCopyManagerClass
@@ -16,9 +17,12 @@ Public Class BackgroundCopyManagerClass
 	Private Shared m_Lock As FileStream
 
 	Public Sub New()
+		Directory.CreateDirectory(Folder)
+	End Sub
+
+	Friend Shared Sub StartWorker()
 		SyncLock Jobs
 			If m_Worker Is Nothing Then
-				Directory.CreateDirectory(Folder)
 				m_Worker = New Thread(AddressOf Work)
 				m_Worker.IsBackground = True
 				m_Worker.Start()

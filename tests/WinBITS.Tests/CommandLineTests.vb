@@ -20,15 +20,17 @@ Public Class CommandLineTests
 
     <Fact>
     Public Sub AddMakesOneJobPerCommandAndOnlyAddStartsIt()
-        Assert.Equal(0, RunProgram("add started " & Work & " http://127.0.0.1:9/dir/one.zip http://127.0.0.1:9/two.txt"))
+        Dim one As String = SourceFile("one.zip", "first"), two As String = SourceFile("two.txt", "second")
+        Assert.Equal(0, RunProgram("add started " & Work & " " & one & " " & two))
         Assert.Equal(0, RunProgram("add-nostart waiting " & Work & " http://127.0.0.1:9/three.iso"))
 
         Dim jobs As JobCollection = Service.GetListofJobs()
         Assert.Equal(2, jobs.Count)
         Assert.Equal("started", jobs(0).DisplayName)
-        Assert.NotEqual(JobState.Suspended, jobs(0).State)
-        Assert.Equal({"http://127.0.0.1:9/dir/one.zip", "http://127.0.0.1:9/two.txt"}, jobs(0).Files.Select(Function(f) f.RemoteName))
-        Assert.Equal({Work & "\one.zip", Work & "\two.txt"}, jobs(0).Files.Select(Function(f) f.LocalName))
+        ' Queued for the window, or being fetched by it: the command's own end never fails the job.
+        Assert.DoesNotContain(jobs(0).State, {JobState.Suspended, JobState.Error})
+        Assert.Equal({one, two}, jobs(0).Files.Select(Function(f) f.RemoteName))
+        Assert.Equal({Work & "\source-one.zip", Work & "\source-two.txt"}, jobs(0).Files.Select(Function(f) f.LocalName))
         Assert.Equal("waiting", jobs(1).DisplayName)
         Assert.Equal(JobState.Suspended, jobs(1).State)
     End Sub
