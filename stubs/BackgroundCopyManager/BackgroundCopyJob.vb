@@ -235,7 +235,6 @@ Public Class BackgroundCopyJob
 
 	Public Sub SetNotifyInterface(ByVal Val As Object) Implements IBackgroundCopyJob.SetNotifyInterface
 		m_Callback = Val
-		BackgroundCopyManagerClass.StartWorker()
 	End Sub
 
 End Class

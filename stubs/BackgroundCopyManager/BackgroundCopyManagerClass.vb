@@ -1,7 +1,7 @@
 ' Stand-in for the Windows BITS service (see Interop.vb). Jobs are kept as one file each in a folder
 ' under LocalApplicationData, so they outlive the process; one process at a time, the one holding the
-' lock on worker.lock there, transfers them on a background thread. Only a process that takes the jobs'
-' notices (the window) does so, as the notices are called in the process doing the transfer.
+' lock on worker.lock there, transfers them on a background thread. Only a process that lists the jobs
+' (the window) does so, and it takes their notices; one that only adds jobs (the command line) never.
 Imports System.Threading
 
 Public Class BackgroundCopyManagerClass
@@ -20,7 +20,7 @@ Public Class BackgroundCopyManagerClass
 		Directory.CreateDirectory(Folder)
 	End Sub
 
-	Friend Shared Sub StartWorker()
+	Private Shared Sub StartWorker()
 		SyncLock Jobs
 			If m_Worker Is Nothing Then
 				m_Worker = New Thread(AddressOf Work)
@@ -48,9 +48,11 @@ Public Class BackgroundCopyManagerClass
 	End Sub
 
 	''' <summary>
-	''' Flag 0 lists the current user's jobs, flag 1 every job, in the order they were made.
+	''' Flag 0 lists the current user's jobs, flag 1 every job, in the order they were made. The first
+	''' list starts this process's worker.
 	''' </summary>
 	Public Sub EnumJobs(ByVal dwFlags As UInteger, ByRef ppenum As IEnumBackgroundCopyJobs) Implements IBackgroundCopyManager.EnumJobs
+		StartWorker()
 		ppenum = New ItemEnum(Scan().Where(Function(j) dwFlags = 1 OrElse j.Owner = CurrentOwner).ToList())
 	End Sub
 
