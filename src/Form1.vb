@@ -129,9 +129,9 @@ Public Class Form1
         LoadOptions()
         ' Must follow LoadOptions, which sets this box from the settings file.
         If frmOptions.GlobalForm.chkStartMinimized.Checked Then
-            Me.WindowState = FormWindowState.Minimized
             Me.ShowInTaskbar = False
             Me.FormBorderStyle = Windows.Forms.FormBorderStyle.SizableToolWindow
+            Me.WindowState = FormWindowState.Minimized
         End If
 
         'attach to BITS and retrieve actual list
@@ -173,10 +173,10 @@ Public Class Form1
 
     Private Sub Form1_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
         ' A tool-window border with no taskbar entry keeps the window out of Alt+Tab as well. The
-        ' tray icon brings it back.
+        ' tray icon brings it back. Each is set only when it differs, as setting it raises SizeChanged.
         If Me.WindowState = FormWindowState.Minimized And frmOptions.GlobalForm.chkMinimize.Checked Then
-            Me.ShowInTaskbar = False
-            Me.FormBorderStyle = Windows.Forms.FormBorderStyle.SizableToolWindow
+            If Me.ShowInTaskbar Then Me.ShowInTaskbar = False
+            If Me.FormBorderStyle <> Windows.Forms.FormBorderStyle.SizableToolWindow Then Me.FormBorderStyle = Windows.Forms.FormBorderStyle.SizableToolWindow
         End If
     End Sub
 
@@ -350,10 +350,11 @@ Public Class Form1
                 If BITS.GetListofJobs()(JobList.SelectedItems(0).Index).State = WinBITS.BITS.JobState.Transferred Then
                     ContextMenuToolBar.MenuItems(5).Enabled = True
                     ContextMenuToolBar.MenuItems(6).Enabled = True
-                    ContextMenuToolBar.MenuItems(4).Enabled = False
+                    ContextMenuToolBar.MenuItems(2).Enabled = False
                 Else
                     ContextMenuToolBar.MenuItems(5).Enabled = False
                     ContextMenuToolBar.MenuItems(6).Enabled = False
+                    ContextMenuToolBar.MenuItems(2).Enabled = True
                 End If
 
 
@@ -736,7 +737,8 @@ OK:
                 Else
                     System.Windows.Forms.Application.EnableVisualStyles()
                     System.Windows.Forms.Application.DoEvents()
-                    AddnewJob(B)
+                    ' Opened after this tick returns, so that the timer goes on ticking meanwhile.
+                    Me.BeginInvoke(New Action(Of String)(AddressOf AddnewJob), B)
                 End If
 
             End If

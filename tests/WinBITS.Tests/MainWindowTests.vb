@@ -78,6 +78,19 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub ClosingWithCloseToTrayKeepsTheWindowMinimisedWithoutTaskbarEntry()
+        frmOptions.GlobalForm.chkClose.Checked = True
+        Dim window As Form1 = StartWindow()
+
+        window.Close()
+        Application.DoEvents()
+
+        Assert.False(window.IsDisposed)
+        Assert.Equal(FormWindowState.Minimized, window.WindowState)
+        Assert.False(window.ShowInTaskbar)
+    End Sub
+
+    <Fact>
     Public Sub FinishedJobIsAutoCompletedAndAnnounced()
         frmOptions.GlobalForm.chkBoxAutoComplete.Checked = True
         frmOptions.GlobalForm.txtDuration.Text = "200"
