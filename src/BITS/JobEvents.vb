@@ -14,20 +14,31 @@ Public Class JobEvents
 	Public Event JobTransferred(ByVal sender As Object, ByVal e As JobEventArgs)
 	Public Event JobError(ByVal sender As Object, ByVal e As JobErrorEventArgs)
 
-	Private m_Context As SynchronizationContext = If(SynchronizationContext.Current, New SynchronizationContext())
+	Private m_Context As SynchronizationContext
+
+	Public Sub New()
+		m_Context = SynchronizationContext.Current
+		If m_Context Is Nothing Then m_Context = New SynchronizationContext()
+	End Sub
 
 	Public Sub AddJob(ByVal eventJob As Job)
 		eventJob.CopyJob.SetNotifyInterface(Me)
 	End Sub
 
 	Private Sub OnJobTransferred(ByVal pJob As IBackgroundCopyJob) Implements IBackgroundCopyCallback.JobTransferred
-		Dim args As New JobEventArgs(New Job(pJob))
-		m_Context.Post(Sub(state) RaiseEvent JobTransferred(Me, args), Nothing)
+		m_Context.Post(AddressOf RaiseJobTransferred, New JobEventArgs(New Job(pJob)))
+	End Sub
+
+	Private Sub RaiseJobTransferred(ByVal args As Object)
+		RaiseEvent JobTransferred(Me, args)
 	End Sub
 
 	Private Sub OnJobError(ByVal pJob As IBackgroundCopyJob) Implements IBackgroundCopyCallback.JobError
-		Dim args As New JobErrorEventArgs(New Job(pJob))
-		m_Context.Post(Sub(state) RaiseEvent JobError(Me, args), Nothing)
+		m_Context.Post(AddressOf RaiseJobError, New JobErrorEventArgs(New Job(pJob)))
+	End Sub
+
+	Private Sub RaiseJobError(ByVal args As Object)
+		RaiseEvent JobError(Me, args)
 	End Sub
 
 End Class
