@@ -649,13 +649,13 @@ L0:
             NotifyIcon1.Text = "Average Speed: 0 KB/s"
         End If
 
-        ' JobID is the job index stored by ShowDetails. The progress bar value has to stay within
-        ' the Maximum set there.
+        ' JobID is the job index stored by ShowDetails. The progress bar value, in kilobytes as
+        ' there, has to stay within the Maximum set there.
         If frmInfo.shown Then
             frmInfo.txtTransferred.Text = FormatSize(BITS.GetListofJobs()(frmInfo.JobID).Progress.BytesTransferred)
             frmInfo.txtState.Text = BITS.GetListofJobs()(frmInfo.JobID).State.ToString
             frmInfo.txtPercent.Text = Mid$(BITS.GetListofJobs()(frmInfo.JobID).Progress.BytesTransferred / BITS.GetListofJobs()(frmInfo.JobID).Progress.BytesTotal * 100, 1, 4) & " %"
-            frmInfo.ProgressBar1.Value = CInt(BITS.GetListofJobs()(frmInfo.JobID).Progress.BytesTransferred)
+            frmInfo.ProgressBar1.Value = CInt(BITS.GetListofJobs()(frmInfo.JobID).Progress.BytesTransferred / 1024)
         End If
 
     End Sub
@@ -772,6 +772,8 @@ OK:
 
             If BITS.GetListofJobs()(i).Progress.BytesTotal > 0 Then
                 JobList.Items(JobList.Items.Count - 1).SubItems.Add(Mid$(BITS.GetListofJobs()(i).Progress.BytesTransferred / BITS.GetListofJobs()(i).Progress.BytesTotal * 100, 1, 4) & " %")
+            Else
+                JobList.Items(JobList.Items.Count - 1).SubItems.Add("")
             End If
             JobList.Items(JobList.Items.Count - 1).SubItems.Add(BITS.GetListofJobs()(i).Priority.ToString)
         Next
@@ -960,7 +962,8 @@ OK:
         frmInfo.txtStarted.Text = BITS.GetListofJobs()(SelectedIndex).CreationTime.ToString()
         frmInfo.txtPrio.Text = BITS.GetListofJobs()(SelectedIndex).Priority.ToString()
 
-        ' Sizes of 10^11 bytes or more show as "?" and leave the progress bar maximum unchanged.
+        ' Sizes of 10^11 bytes or more show as "?" and leave the progress bar maximum unchanged. The
+        ' bar counts kilobytes, so that every size below that fits its Integer range.
         If BITS.GetListofJobs()(SelectedIndex).Progress.BytesTotal < 100000000000 Then
             frmInfo.txtSize.Text = FormatSize(BITS.GetListofJobs()(SelectedIndex).Progress.BytesTotal)
         Else
@@ -977,12 +980,12 @@ OK:
         Next i
 
         If BITS.GetListofJobs()(SelectedIndex).Progress.BytesTotal < 100000000000 Then
-            frmInfo.ProgressBar1.Maximum = CInt(BITS.GetListofJobs()(SelectedIndex).Progress.BytesTotal)
+            frmInfo.ProgressBar1.Maximum = CInt(BITS.GetListofJobs()(SelectedIndex).Progress.BytesTotal / 1024)
         End If
 
         If BITS.GetListofJobs()(SelectedIndex).Progress.BytesTotal > 0 Then
             frmInfo.txtPercent.Text = Mid$(BITS.GetListofJobs()(SelectedIndex).Progress.BytesTransferred / BITS.GetListofJobs()(SelectedIndex).Progress.BytesTotal * 100, 1, 4) & " %"
-            frmInfo.ProgressBar1.Value = CInt(BITS.GetListofJobs()(SelectedIndex).Progress.BytesTransferred)
+            frmInfo.ProgressBar1.Value = CInt(BITS.GetListofJobs()(SelectedIndex).Progress.BytesTransferred / 1024)
         End If
 
         ' shown and JobID tell UpdateList to refresh this dialog. Ticks keep running during

@@ -19,9 +19,9 @@ Public Class cmdclass
 		' Adds a trailing backslash so the folder and the file name join into one path.
 		If Right(Path, 1) <> "\" Then Path &= "\"
 		For A = 4 To UBound(CommandLine)
-			' The local name is the text after the last slash. An address ending in a slash gives
-			' an empty name.
-			oJob.AddFile(Path & LastPath(CommandLine(A)), CommandLine(A))
+			' The local name is the text after the last slash of the cleaned address, as for a list
+			' file. An address ending in a slash gives an empty name.
+			oJob.AddFile(Path & LastPath(CheckURL(CommandLine(A))), CommandLine(A))
 		Next A
 		If CommandLine(1) = "add" Then oJob.ResumeJob()
 	End Sub
@@ -31,7 +31,7 @@ Public Class cmdclass
 		Dim A2 As String, A3() As String
 		Dim A4() As Byte, BitsMgr As BITS.Manager, NewBtJob As BITS.Job, BasePath As String
 
-		FileB = New IO.FileStream(FileN, IO.FileMode.Open)
+		FileB = New IO.FileStream(FileN, IO.FileMode.Open, IO.FileAccess.Read)
 		ReDim A4(FileB.Length - 1)
 		FileB.Read(A4, 0, FileB.Length)
 		FileB.Flush()

@@ -59,12 +59,12 @@ Partial Public Class frmAddNew
 
             If DLList.Items(prio).SubItems(2).Text = "yes" Then 'passwort vorhanden
                 If Mid(DLList.Items(prio).Text, 1, 7) = "http://" Then
-                    NewURL = "http://" & PWList.Items(prio).Text & ":" & PWList.Items(prio).SubItems(1).Text & "@" & Mid(DLList.Items(prio).Text, 8)
+                    NewURL = "http://" & Uri.EscapeDataString(PWList.Items(prio).Text) & ":" & Uri.EscapeDataString(PWList.Items(prio).SubItems(1).Text) & "@" & Mid(DLList.Items(prio).Text, 8)
                     NewJob.AddFile(DLList.Items(prio).SubItems(1).Text, NewURL)
                 End If
 
                 If Mid(DLList.Items(prio).Text, 1, 8) = "https://" Then
-                    NewURL = "https://" & PWList.Items(prio).Text & ":" & PWList.Items(prio).SubItems(1).Text & "@" & Mid(DLList.Items(prio).Text, 9)
+                    NewURL = "https://" & Uri.EscapeDataString(PWList.Items(prio).Text) & ":" & Uri.EscapeDataString(PWList.Items(prio).SubItems(1).Text) & "@" & Mid(DLList.Items(prio).Text, 9)
                     NewJob.AddFile(DLList.Items(prio).SubItems(1).Text, NewURL)
                 End If
             Else 'normal download
@@ -310,7 +310,7 @@ exitBrowse:
         Dim Splitter() As String
 
         'open file
-        fs = New FileStream(FilePath, FileMode.Open)
+        fs = New FileStream(FilePath, FileMode.Open, FileAccess.Read)
         'read file
         Dim b(fs.Length - 1) As Byte
         ' Reads the whole file at once. ASCII decoding turns non-ASCII bytes into "?".

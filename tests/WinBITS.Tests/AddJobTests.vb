@@ -18,8 +18,16 @@ Public Class AddJobTests
         dialog.txtName.Text = "from dialog"
         dialog.ComboPrio.SelectedIndex = 1
         dialog.CheckBox1.Checked = False
-        AddRow(dialog, "http://host/a.zip", Work & "\a.zip", "user", "secret")
+        AddRow(dialog, "http://host/a.zip", Work & "\a.zip", "us@er", "secret")
         AddRow(dialog, "http://host/b.zip", Work & "\b.zip", "-", "-")
+        AddRow(dialog, "https://host/c.zip", Work & "\c.zip", "me@home", "p:w/#1")
+        dialog.txtPath.Text = Work & "\"
+        Dim list As String = Path.Combine(Work, "list.txt")
+        File.WriteAllText(list, "http://host/d.zip")
+        ' Open for reading elsewhere, as a read-only file is: reading it still works.
+        Using reader As New FileStream(list, FileMode.Open, FileAccess.Read, FileShare.Read)
+            CallPrivate(dialog, "LoadURLFile", list)
+        End Using
 
         CallPrivate(dialog, "cmdAddJob_Click", Nothing, EventArgs.Empty)
 
@@ -28,8 +36,8 @@ Public Class AddJobTests
         Assert.Equal("from dialog", made.DisplayName)
         Assert.Equal(JobPriority.High, made.Priority)
         Assert.Equal(JobState.Suspended, made.State)
-        Assert.Equal({"http://user:secret@host/a.zip", "http://host/b.zip"}, made.Files.Select(Function(f) f.RemoteName))
-        Assert.Equal({Work & "\a.zip", Work & "\b.zip"}, made.Files.Select(Function(f) f.LocalName))
+        Assert.Equal({"http://us%40er:secret@host/a.zip", "http://host/b.zip", "https://me%40home:p%3Aw%2F%231@host/c.zip", "http://host/d.zip"}, made.Files.Select(Function(f) f.RemoteName))
+        Assert.Equal({Work & "\a.zip", Work & "\b.zip", Work & "\c.zip", Work & "\d.zip"}, made.Files.Select(Function(f) f.LocalName))
         dialog.Dispose()
     End Sub
 

@@ -22,7 +22,7 @@ Public Class CommandLineTests
     Public Sub AddMakesOneJobPerCommandAndOnlyAddStartsIt()
         Dim one As String = SourceFile("one.zip", "first"), two As String = SourceFile("two.txt", "second")
         Assert.Equal(0, RunProgram("add started " & Work & " " & one & " " & two))
-        Assert.Equal(0, RunProgram("add-nostart waiting " & Work & " http://127.0.0.1:9/three.iso"))
+        Assert.Equal(0, RunProgram("add-nostart waiting " & Work & " http://127.0.0.1:9/three.iso?x=1"))
 
         Dim jobs As JobCollection = Service.GetListofJobs()
         Assert.Equal(2, jobs.Count)
@@ -33,6 +33,7 @@ Public Class CommandLineTests
         Assert.Equal({Work & "\source-one.zip", Work & "\source-two.txt"}, jobs(0).Files.Select(Function(f) f.LocalName))
         Assert.Equal("waiting", jobs(1).DisplayName)
         Assert.Equal(JobState.Suspended, jobs(1).State)
+        Assert.Equal(Work & "\three.isox=1", jobs(1).Files(0).LocalName)
     End Sub
 
     <Fact>
@@ -40,7 +41,10 @@ Public Class CommandLineTests
         Dim list As String = Path.Combine(Work, "list.txt")
         File.WriteAllText(list, "http://host/a%20b.zip?x=1,2" & vbCrLf & "https://host/secure.zip" & vbCrLf & "ftp://host/c.zip" & vbCrLf & vbCrLf & "http://host/d.zip" & vbLf & "http://host/e.zip")
 
-        Dim command As New cmdclass({"WinBITS.exe", "addlist-nostart", "list", Work, list})
+        ' Open for reading elsewhere, as a read-only file is: reading it still works.
+        Using reader As New FileStream(list, FileMode.Open, FileAccess.Read, FileShare.Read)
+            Dim command As New cmdclass({"WinBITS.exe", "addlist-nostart", "list", Work, list})
+        End Using
 
         Dim listed As Job = Service.GetListofJobs()(0)
         Assert.Equal(JobState.Suspended, listed.State)

@@ -49,36 +49,73 @@ Public Class MainWindowTests
         Assert.Equal("Low", Row(window)(5))
     End Sub
 
+    ''' <summary>
+    ''' Opens the details of the first row from the toolbar; the action reads the dialog, which is
+    ''' then closed.
+    ''' </summary>
+    Private Shared Sub ShowDetails(ByVal window As Form1, ByVal action As Action(Of frmInfo))
+        window.JobList.Items(0).Selected = True
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    Dim info As frmInfo = CType(GetPrivate(window, "frmInfo"), frmInfo)
+                                    If Not info.Visible Then Exit Sub
+                                    closer.Stop()
+                                    action(info)
+                                    info.Close()
+                                End Sub
+        closer.Start()
+        CallPrivate(window, "ToolBar1_ButtonClick", window.ToolBar1, New ToolBarButtonClickEventArgs(window.ToolBarButton2))
+    End Sub
+
     <Fact>
     Public Sub DetailsShowTheJobAndCopyAFileUrl()
         Dim url As String = SourceFile("c.txt", "details")
         Dim shown As Job = NewJob("details", "c.txt", url)
         shown.AddFile(Work & "\d.txt", "http://127.0.0.1:9/d.txt")
         Dim window As Form1 = StartWindow()
-        window.JobList.Items(0).Selected = True
         Dim fields() As String = Nothing
         Dim copied As String = Nothing
-        Dim closer As New Timer With {.Interval = 100}
-        AddHandler closer.Tick, Sub()
-                                    Dim info As frmInfo = CType(GetPrivate(window, "frmInfo"), frmInfo)
-                                    If Not info.Visible Then Exit Sub
-                                    closer.Stop()
-                                    fields = {info.Text, info.txtUsername.Text, info.txtFiles.Text, info.txtState.Text, info.txtStarted.Text, info.txtPrio.Text, info.txtSize.Text, info.FileList.Items(0).Text, info.FileList.Items(0).SubItems(1).Text, info.FileList.Items(1).SubItems(1).Text}
-                                    info.FileList.Items(0).Selected = True
-                                    CallPrivate(info, "MenuItem1_Click", Nothing, EventArgs.Empty)
-                                    copied = Clipboard.GetText()
-                                    info.Close()
-                                End Sub
-        closer.Start()
 
-        CallPrivate(window, "ToolBar1_ButtonClick", window.ToolBar1, New ToolBarButtonClickEventArgs(window.ToolBarButton2))
+        ShowDetails(window, Sub(info)
+                                fields = {info.Text, info.txtUsername.Text, info.txtFiles.Text, info.txtState.Text, info.txtStarted.Text, info.txtPrio.Text, info.txtSize.Text, info.FileList.Items(0).Text, info.FileList.Items(0).SubItems(1).Text, info.FileList.Items(1).SubItems(1).Text}
+                                info.FileList.Items(0).Selected = True
+                                CallPrivate(info, "MenuItem1_Click", Nothing, EventArgs.Empty)
+                                copied = Clipboard.GetText()
+                            End Sub)
 
         Assert.Equal({"Job: details", Environment.UserName, "2", "Suspended", shown.CreationTime.ToString(), "Normal", "?", url, Work & "\c.txt", Work & "\d.txt"}, fields)
         Assert.Equal(url, copied)
     End Sub
 
     <Fact>
-    Public Sub ClosingWithCloseToTrayKeepsTheWindowMinimisedWithoutTaskbarEntry()
+    Public Sub DetailsShowAJobOfMoreThanTwoGigabytes()
+        Dim source As String = Path.Combine(Work, "big.iso")
+        Using sparse As New FileStream(source, FileMode.Create)
+            sparse.SetLength(3000000000L)
+        End Using
+        Dim big As Job = NewJob("big", "big.iso", New Uri(source).AbsoluteUri)
+        Dim window As Form1 = StartWindow()
+        big.ResumeJob()
+        Assert.True(WaitFor(Function() big.State = JobState.Transferring))
+        big.Suspend()
+        Dim size As String = Nothing
+
+        ShowDetails(window, Sub(info) size = info.txtSize.Text)
+
+        big.Cancel()
+        Assert.Equal("2.79 GB", size)
+    End Sub
+
+    <Fact>
+    Public Sub JobWithNoBytesYetKeepsEachValueInItsColumn()
+        Service.CreateJob("empty")
+        Dim window As Form1 = StartWindow()
+
+        Assert.Equal({"empty", "Suspended", "0 B", "0 B", "", "Normal"}, Row(window))
+    End Sub
+
+    <Fact>
+    Public Sub ClosingWithCloseToTrayKeepsTheWindowMinimisedAndTrayExitEndsIt()
         frmOptions.GlobalForm.chkClose.Checked = True
         Dim window As Form1 = StartWindow()
 
@@ -88,6 +125,11 @@ Public Class MainWindowTests
         Assert.False(window.IsDisposed)
         Assert.Equal(FormWindowState.Minimized, window.WindowState)
         Assert.False(window.ShowInTaskbar)
+        ' Tray Exit: Application.Exit closes every form the message loop lists; the test has none, so
+        ' it closes the window as Exit would.
+        CallPrivate(window, "MenuItem29_Click", Nothing, EventArgs.Empty)
+        window.Close()
+        Assert.True(window.IsDisposed)
     End Sub
 
     <Fact>
