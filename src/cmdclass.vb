@@ -27,29 +27,29 @@ Public Class cmdclass
 	End Sub
 
 	Private Sub CMDLoadURLFile(ByVal CommandLine() As String)
-		Dim FileN As String = CommandLine(4), FileB As IO.FileStream, A As Integer
-		Dim A2 As String, A3() As String
-		Dim A4() As Byte, BitsMgr As BITS.Manager, NewBtJob As BITS.Job, BasePath As String
+		Dim FileName As String = CommandLine(4), ListStream As IO.FileStream, A As Integer
+		Dim Content As String, Lines() As String
+		Dim Bytes() As Byte, BitsMgr As BITS.Manager, NewBtJob As BITS.Job, BasePath As String
 
-		FileB = New IO.FileStream(FileN, IO.FileMode.Open, IO.FileAccess.Read)
-		ReDim A4(FileB.Length - 1)
-		FileB.Read(A4, 0, FileB.Length)
-		FileB.Flush()
-		FileB.Close()
+		ListStream = New IO.FileStream(FileName, IO.FileMode.Open, IO.FileAccess.Read)
+		ReDim Bytes(ListStream.Length - 1)
+		ListStream.Read(Bytes, 0, ListStream.Length)
+		ListStream.Flush()
+		ListStream.Close()
 
 		BitsMgr = New BITS.Manager
 		NewBtJob = BitsMgr.CreateJob(CommandLine(2))
 		BasePath = CommandLine(3)
 		If Right(BasePath, 1) <> "\" Then BasePath &= "\"
 
-		A2 = System.Text.Encoding.ASCII.GetString(A4)
+		Content = System.Text.Encoding.ASCII.GetString(Bytes)
 		' Lines are split only on CRLF. Only lines that start with lowercase "http:" are queued.
-		A3 = Split(A2, vbCrLf)
-		For A = 0 To UBound(A3)
-			If Mid(A3(A), 1, 5) = "http:" Then
+		Lines = Split(Content, vbCrLf)
+		For A = 0 To UBound(Lines)
+			If Mid(Lines(A), 1, 5) = "http:" Then
 				' CheckURL cleans only the local file name. The remote address is queued exactly
 				' as written.
-				NewBtJob.AddFile(BasePath & LastPath(CheckURL(A3(A))), A3(A))
+				NewBtJob.AddFile(BasePath & LastPath(CheckURL(Lines(A))), Lines(A))
 			End If
 		Next A
 
@@ -75,14 +75,14 @@ Public Class cmdclass
 	End Function
 
 	Private Function LastPath(ByVal Path As String) As String
-		Dim A As Long, C As String, D As String
+		Dim A As Long, C As String, NewPath As String
 
 		For A = Len(Path) To 1 Step -1
 			C = Mid(Path, A, 1)
 			If (C = "/") Or (C = "\") Then Exit For
-			D = C & D
+			NewPath = C & NewPath
 		Next A
-		Return D
+		Return NewPath
 	End Function
 
 End Class
