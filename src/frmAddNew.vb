@@ -35,7 +35,7 @@ Partial Public Class frmAddNew
             Exit Sub
         End If
 
-        Dim prio As Integer
+        Dim i As Integer
         Dim NewURL As String
 
 
@@ -55,20 +55,20 @@ Partial Public Class frmAddNew
         End Select
 
 
-        For prio = 0 To DLList.Items.Count - 1
+        For i = 0 To DLList.Items.Count - 1
 
-            If DLList.Items(prio).SubItems(2).Text = "yes" Then 'passwort vorhanden
-                If Mid(DLList.Items(prio).Text, 1, 7) = "http://" Then
-                    NewURL = "http://" & Uri.EscapeDataString(PWList.Items(prio).Text) & ":" & Uri.EscapeDataString(PWList.Items(prio).SubItems(1).Text) & "@" & Mid(DLList.Items(prio).Text, 8)
-                    NewJob.AddFile(DLList.Items(prio).SubItems(1).Text, NewURL)
+            If DLList.Items(i).SubItems(2).Text = "yes" Then 'passwort vorhanden
+                If Mid(DLList.Items(i).Text, 1, 7) = "http://" Then
+                    NewURL = "http://" & Uri.EscapeDataString(PWList.Items(i).Text) & ":" & Uri.EscapeDataString(PWList.Items(i).SubItems(1).Text) & "@" & Mid(DLList.Items(i).Text, 8)
+                    NewJob.AddFile(DLList.Items(i).SubItems(1).Text, NewURL)
                 End If
 
-                If Mid(DLList.Items(prio).Text, 1, 8) = "https://" Then
-                    NewURL = "https://" & Uri.EscapeDataString(PWList.Items(prio).Text) & ":" & Uri.EscapeDataString(PWList.Items(prio).SubItems(1).Text) & "@" & Mid(DLList.Items(prio).Text, 9)
-                    NewJob.AddFile(DLList.Items(prio).SubItems(1).Text, NewURL)
+                If Mid(DLList.Items(i).Text, 1, 8) = "https://" Then
+                    NewURL = "https://" & Uri.EscapeDataString(PWList.Items(i).Text) & ":" & Uri.EscapeDataString(PWList.Items(i).SubItems(1).Text) & "@" & Mid(DLList.Items(i).Text, 9)
+                    NewJob.AddFile(DLList.Items(i).SubItems(1).Text, NewURL)
                 End If
             Else 'normal download
-                NewJob.AddFile(DLList.Items(prio).SubItems(1).Text, DLList.Items(prio).Text)
+                NewJob.AddFile(DLList.Items(i).SubItems(1).Text, DLList.Items(i).Text)
             End If
         Next
 
@@ -111,49 +111,49 @@ Partial Public Class frmAddNew
 
     Private Sub cmdAddURL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddURL.Click
         'Add URL
-        Dim FileFormat As frmAddURL = New frmAddURL
+        Dim frmAddURL As frmAddURL = New frmAddURL
         If RadioSelect.Checked Then
-            FileFormat.Set_Select(True)
+            frmAddURL.Set_Select(True)
         Else
-            FileFormat.Set_Select(False)
+            frmAddURL.Set_Select(False)
         End If
         ' Makes the child dialog topmost as well, so it stays above this form.
         If Me.TopMost = True Then
-            FileFormat.TopMost = True
+            frmAddURL.TopMost = True
         End If
-        If FileFormat.ShowDialog() = DialogResult.OK Then
+        If frmAddURL.ShowDialog() = DialogResult.OK Then
             If RadioSelect.Checked Then
-                If FileFormat.CheckBox1.Checked Then
-                    PWList.Items.Add(FileFormat.txtUsername.Text)
-                    PWList.Items(PWList.Items.Count - 1).SubItems.Add(FileFormat.txtPassword.Text)
-                    DLList.Items.Add(FileFormat.txtURL.Text)
-                    DLList.Items(DLList.Items.Count - 1).SubItems.Add(FileFormat.SaveFileDialog1.FileName)
+                If frmAddURL.CheckBox1.Checked Then
+                    PWList.Items.Add(frmAddURL.txtUsername.Text)
+                    PWList.Items(PWList.Items.Count - 1).SubItems.Add(frmAddURL.txtPassword.Text)
+                    DLList.Items.Add(frmAddURL.txtURL.Text)
+                    DLList.Items(DLList.Items.Count - 1).SubItems.Add(frmAddURL.SaveFileDialog1.FileName)
                     DLList.Items(DLList.Items.Count - 1).SubItems.Add("yes")
                 Else
                     PWList.Items.Add("-")
                     PWList.Items(PWList.Items.Count - 1).SubItems.Add("-")
-                    DLList.Items.Add(FileFormat.txtURL.Text)
-                    DLList.Items(DLList.Items.Count - 1).SubItems.Add(FileFormat.SaveFileDialog1.FileName)
+                    DLList.Items.Add(frmAddURL.txtURL.Text)
+                    DLList.Items(DLList.Items.Count - 1).SubItems.Add(frmAddURL.SaveFileDialog1.FileName)
                     DLList.Items(DLList.Items.Count - 1).SubItems.Add("no")
                 End If
             Else
-                If FileFormat.CheckBox1.Checked Then
-                    PWList.Items.Add(FileFormat.txtUsername.Text)
-                    PWList.Items(PWList.Items.Count - 1).SubItems.Add(FileFormat.txtPassword.Text)
-                    DLList.Items.Add(FileFormat.txtURL.Text)
+                If frmAddURL.CheckBox1.Checked Then
+                    PWList.Items.Add(frmAddURL.txtUsername.Text)
+                    PWList.Items(PWList.Items.Count - 1).SubItems.Add(frmAddURL.txtPassword.Text)
+                    DLList.Items.Add(frmAddURL.txtURL.Text)
                     ' The local path is the folder plus the last segment of the cleaned URL.
-                    DLList.Items(DLList.Items.Count - 1).SubItems.Add(txtPath.Text & LastPath(CheckURL(FileFormat.txtURL.Text)))
+                    DLList.Items(DLList.Items.Count - 1).SubItems.Add(txtPath.Text & LastPath(CheckURL(frmAddURL.txtURL.Text)))
                     DLList.Items(DLList.Items.Count - 1).SubItems.Add("yes")
                 Else
                     PWList.Items.Add("-")
                     PWList.Items(PWList.Items.Count - 1).SubItems.Add("-")
-                    DLList.Items.Add(FileFormat.txtURL.Text)
-                    DLList.Items(DLList.Items.Count - 1).SubItems.Add(txtPath.Text & LastPath(CheckURL(FileFormat.txtURL.Text)))
+                    DLList.Items.Add(frmAddURL.txtURL.Text)
+                    DLList.Items(DLList.Items.Count - 1).SubItems.Add(txtPath.Text & LastPath(CheckURL(frmAddURL.txtURL.Text)))
                     DLList.Items(DLList.Items.Count - 1).SubItems.Add("no")
                 End If
             End If
         End If
-        FileFormat.Dispose()
+        frmAddURL.Dispose()
     End Sub
 
     Private Sub RadioSelect_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioSelect.CheckedChanged
