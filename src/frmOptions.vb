@@ -43,9 +43,9 @@ Public Class frmOptions
         'Open a file stream and write the properties to their specific lines
 
         Dim optlist As String
-        Dim datestr As String
+        Dim endings As String
         Dim i As Integer
-        Dim BS As System.IO.FileStream
+        Dim SettingsFile As System.IO.FileStream
         Dim dur As String
 
         If chkBoxAutoComplete.Checked Then
@@ -133,22 +133,22 @@ Public Class frmOptions
         ' i is still 0 here, so this takes the first ending. The list is sorted, so endings are
         ' saved alphabetically, e.g. ".exe;.rar;.zip".
         If lstEndings.Items.Count > 0 Then
-            datestr = lstEndings.Items.Item(i)
+            endings = lstEndings.Items.Item(i)
         Else
             GoTo nofiles
         End If
 
         If lstEndings.Items.Count > 1 Then
             For i = 1 To lstEndings.Items.Count - 1
-                datestr = datestr & ";" & lstEndings.Items.Item(i)
+                endings = endings & ";" & lstEndings.Items.Item(i)
             Next
         End If
 
 nofiles:
 
-        ' With no endings, datestr is Nothing and an empty line is written, which keeps the
+        ' With no endings listed, endings is Nothing and an empty line is written, which keeps the
         ' following lines at their positions.
-        optlist = optlist & vbNewLine & datestr
+        optlist = optlist & vbNewLine & endings
 
         If chkRetry.Checked Then
             optlist = optlist & vbNewLine & "1"
@@ -158,12 +158,12 @@ nofiles:
 
         optlist = optlist & vbNewLine & txtTimes.Text
 
-        BS = New System.IO.FileStream(System.Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\WinBITS\settings.dat", IO.FileMode.Create)
+        SettingsFile = New System.IO.FileStream(System.Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\WinBITS\settings.dat", IO.FileMode.Create)
         ' ASCII encoding gives one byte per character, so the character count matches the byte
         ' count. Characters outside ASCII are written as "?".
-        BS.Write(System.Text.Encoding.ASCII.GetBytes("WinBITS Configuration File. Do not touch! " & vbNewLine & optlist), 0, Len("WinBITS Configuration File. Do not touch! " & vbNewLine & optlist))
-        BS.Flush()
-        BS.Close()
+        SettingsFile.Write(System.Text.Encoding.ASCII.GetBytes("WinBITS Configuration File. Do not touch! " & vbNewLine & optlist), 0, Len("WinBITS Configuration File. Do not touch! " & vbNewLine & optlist))
+        SettingsFile.Flush()
+        SettingsFile.Close()
 
         Exit Sub
 
