@@ -240,7 +240,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub JobList_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles JobList.MouseUp
+    Private Sub JobList_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles JobList.MouseUp
         If e.Button = MouseButtons.Right Then
             If JobList.SelectedItems.Count > 0 Then
                 ' Remembers the row the menu was opened for, which MenuItem6 then cancels.
@@ -685,13 +685,13 @@ L0:
         ' twice in a row.
         If Clipboard.GetDataObject Is Nothing Then Exit Sub
         If LastClipboard <> Clipboard.GetDataObject.GetData(DataFormats.Text, True) Then
-            Dim B As String = Clipboard.GetDataObject.GetData(DataFormats.Text, True)
-            LastClipboard = B
+            Dim ClipboardText As String = Clipboard.GetDataObject.GetData(DataFormats.Text, True)
+            LastClipboard = ClipboardText
 
-            If Mid$(B, 1, 7) = "http://" Or Mid$(B, 1, 7) = "file://" Then
+            If Mid$(ClipboardText, 1, 7) = "http://" Or Mid$(ClipboardText, 1, 7) = "file://" Then
                 'check if file type is correct
 
-                Dim st As String = B
+                Dim st As String = ClipboardText
                 Do
                     st = Mid$(st, InStr(st, ".") + 1)
                 Loop Until InStr(st, ".") = 0
@@ -711,7 +711,7 @@ OK:
                 ' meanwhile are therefore appended to the open dialog rather than opening a second
                 ' one.
                 If AddJobFormOpen Then
-                    Dim url() As String = Split(B, vbCrLf)
+                    Dim url() As String = Split(ClipboardText, vbCrLf)
 
                     Dim x As Integer
 
@@ -738,7 +738,7 @@ OK:
                     System.Windows.Forms.Application.EnableVisualStyles()
                     System.Windows.Forms.Application.DoEvents()
                     ' Opened after this tick returns, so that the timer goes on ticking meanwhile.
-                    Me.BeginInvoke(New Action(Of String)(AddressOf AddnewJob), B)
+                    Me.BeginInvoke(New Action(Of String)(AddressOf AddnewJob), ClipboardText)
                 End If
 
             End If
@@ -896,11 +896,11 @@ OK:
         frmOptions.GlobalForm.txtSoundPath.Text = d(12)
 
         'read last window positions
-        Dim zaxles() As String = Split(d(13), ",")
-        Me.Top = CInt(zaxles(0))
-        Me.Left = CInt(zaxles(1))
-        Me.Height = CInt(zaxles(2))
-        Me.Width = CInt(zaxles(3))
+        Dim WindowPosition() As String = Split(d(13), ",")
+        Me.Top = CInt(WindowPosition(0))
+        Me.Left = CInt(WindowPosition(1))
+        Me.Height = CInt(WindowPosition(2))
+        Me.Width = CInt(WindowPosition(3))
 
 
         If d(14) = "0" Then
@@ -1080,7 +1080,7 @@ OK:
             .ReShowOnMouseOver = False
 
 
-            .Show(Title, Text, Integer.Parse(Raise), Integer.Parse(Duration), Integer.Parse(Fall))
+            .Show(Title, Text, Raise, Duration, Fall)
 
 
         End With
@@ -1117,26 +1117,26 @@ OK:
     ''' Binary units with two decimals: 1536 gives "1.50 KB" and 5,368,709,120 gives "5.00 GB".
     ''' Separators follow the current culture.
     ''' </summary>
-    Private Function FormatSize(ByVal dblFileSize As Long) As String
+    Private Function FormatSize(ByVal FileSize As Long) As String
 
-        If dblFileSize < 1024 Then
-            Return String.Format("{0:N0} B", dblFileSize)
+        If FileSize < 1024 Then
+            Return String.Format("{0:N0} B", FileSize)
 
-        ElseIf dblFileSize < 1048576 Then
-            Return String.Format("{0:N2} KB", dblFileSize / 1024)
+        ElseIf FileSize < 1048576 Then
+            Return String.Format("{0:N2} KB", FileSize / 1024)
 
-        ElseIf dblFileSize < 1073741824 Then
-            Return String.Format("{0:N2} MB", dblFileSize / 1048576)
+        ElseIf FileSize < 1073741824 Then
+            Return String.Format("{0:N2} MB", FileSize / 1048576)
 
-        ElseIf dblFileSize >= 1073741824 Then
-            Return String.Format("{0:N2} GB", dblFileSize / 1073741824)
+        ElseIf FileSize >= 1073741824 Then
+            Return String.Format("{0:N2} GB", FileSize / 1073741824)
 
         End If
     End Function
 
-    '------------------------------------------------------đ----- 
+    '------------------------------------------------------------ 
     ' EventHandler 
-    '------------------------------------------------------đ----- 
+    '------------------------------------------------------------ 
     Private Sub myEvents_JobTransferred(ByVal sender As Object, ByVal e As WinBITS.BITS.JobEventArgs) Handles myEvents.JobTransferred
         ' The name is only stored here; the sound and tray notice come from the next timer tick. A
         ' second job finishing before that tick replaces the name.
@@ -1165,27 +1165,27 @@ OK:
 
     End Sub
 
-    '------------------------------------------------------đ----- 
+    '------------------------------------------------------------ 
     ' EventHandler 
-    '------------------------------------------------------đ----- 
+    '------------------------------------------------------------ 
     Private Sub myEvents_JobError(ByVal sender As Object, ByVal e As WinBITS.BITS.JobErrorEventArgs) Handles myEvents.JobError
         If frmOptions.GlobalForm.chkRetry.Checked Then
             Dim st As String = e.Job.DisplayName
-            Dim tempret As Integer
+            Dim Retries As Integer
 
             ' The retry count lives only in the job's display name, as "Name Retry N", so it
-            ' survives a restart. Example: "Backup Retry 2" gives tempret 2, and removing 7 + 1
+            ' survives a restart. Example: "Backup Retry 2" gives Retries 2, and removing 7 + 1
             ' characters leaves "Backup".
             If InStr(st, "Retry") > 0 Then
-                tempret = CInt(Mid$(st, InStr(st, "Retry") + 6))
-                st = Mid$(st, 1, Len(st) - (7 + Len(CStr(tempret))))
+                Retries = CInt(Mid$(st, InStr(st, "Retry") + 6))
+                st = Mid$(st, 1, Len(st) - (7 + Len(CStr(Retries))))
             End If
 
             ' Once N reaches the configured count the job is left in its error state. With 3 set,
             ' the names run Retry 1, 2, 3 and the fourth error stops.
-            If tempret >= CInt(frmOptions.GlobalForm.txtTimes.Text) Then Exit Sub
-            tempret = tempret + 1
-            st = st & " Retry " & tempret
+            If Retries >= CInt(frmOptions.GlobalForm.txtTimes.Text) Then Exit Sub
+            Retries = Retries + 1
+            st = st & " Retry " & Retries
             ' Suspend and resume around the rename so the errored job starts again under its new
             ' name.
             e.Job.Suspend()
