@@ -89,11 +89,7 @@ Public Class BackgroundCopyJob
 	''' worker's, thread.
 	''' </summary>
 	Friend Sub Transfer()
-		SyncLock BackgroundCopyManagerClass.Jobs
-			If Not Active Then Return
-			State = BG_JOB_STATE.BG_JOB_STATE_CONNECTING
-			Save()
-		End SyncLock
+		If Not Reach(BG_JOB_STATE.BG_JOB_STATE_CONNECTING) Then Return
 		Try
 			For Each file As BackgroundCopyFile In Files.ToArray()
 				If Not file.Completed Then file.LearnSize()
@@ -102,21 +98,23 @@ Public Class BackgroundCopyJob
 				If Not file.Completed AndAlso Not file.Fetch(Me) Then Return
 			Next
 		Catch ex As Exception When (Threading.Thread.CurrentThread.ThreadState And Threading.ThreadState.AbortRequested) = 0
-			SyncLock BackgroundCopyManagerClass.Jobs
-				If Not Active Then Return
-				State = BG_JOB_STATE.BG_JOB_STATE_ERROR
-				Save()
-			End SyncLock
-			If m_Callback IsNot Nothing Then m_Callback.JobError(Me)
+			If Reach(BG_JOB_STATE.BG_JOB_STATE_ERROR) AndAlso m_Callback IsNot Nothing Then m_Callback.JobError(Me)
 			Return
 		End Try
+		If Reach(BG_JOB_STATE.BG_JOB_STATE_TRANSFERRED) AndAlso m_Callback IsNot Nothing Then m_Callback.JobTransferred(Me)
+	End Sub
+
+	''' <summary>
+	''' Puts the job in the given state and saves it, unless it was suspended or cancelled meanwhile.
+	''' </summary>
+	Private Function Reach(ByVal newState As BG_JOB_STATE) As Boolean
 		SyncLock BackgroundCopyManagerClass.Jobs
-			If Not Active Then Return
-			State = BG_JOB_STATE.BG_JOB_STATE_TRANSFERRED
+			If Not Active Then Return False
+			State = newState
 			Save()
 		End SyncLock
-		If m_Callback IsNot Nothing Then m_Callback.JobTransferred(Me)
-	End Sub
+		Return True
+	End Function
 
 	Private Sub Change(ByVal action As Action)
 		SyncLock BackgroundCopyManagerClass.Jobs
